@@ -46,7 +46,7 @@ Public Class AssumeMes
                         Continue For
                     End If
 
-                    For val = 1 To 9
+                    For val As Integer = 1 To 9
                         If gBaseGrid(i).getCell(y, x).getAble(val) = True Then
 
                             ' Indexed by cntG, so a branch that fails is overwritten by the next

@@ -79,7 +79,7 @@ Module TypeChanger
         Return strC & strR
     End Function
 
-    Sub DispSolvLog(ByVal pBfrStepIdx As Integer, ByVal pLogFormat As String, ByVal ParamArray prm() As String)
+    Sub DispSolvLog(ByVal pBfrStepIdx As Integer, ByVal pLogFormat As String, ByVal ParamArray prm() As Object)
         Dim vMsg As String
         Dim vMsgs As String()
 

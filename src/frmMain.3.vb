@@ -4,8 +4,6 @@ Imports System.Threading
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Public Property AblePanel As Object
-
     ''' <summary>フォームロード時処理</summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, _
                              ByVal e As System.EventArgs) _
@@ -398,9 +396,6 @@ Partial Public Class frmMain
         ' thread.
         Me.Invoke(New SetFocusDelegate(AddressOf SetFocus))
     End Sub
-
-    ''' <summary>デリゲートメソッド作成</summary>
-    Private Delegate Sub SetFocusDelegate()
 
     ''' <summary>[↑→↓←]キー押下時フォーカス制御</summary>
     Public Sub SetFocus()
