@@ -159,6 +159,7 @@ Module DataIO
 
             Using pSw As StreamWriter = New StreamWriter(pfileDialog.FileName)
                 Dim pMame As Integer    '豆
+                pSw.NewLine = vbCrLf    'fOpenTextが取り除くCR LFで行を終える
 
                 pSw.Write("") '書き込み
 
