@@ -13,7 +13,8 @@ Module Driver
     ''' <summary>Texts of the message boxes answered so far, oldest first.</summary>
     Public Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of DialogResult)
-    Private ReadOnly dialogActions As New Queue(Of Action(Of Form))
+    Private ReadOnly fileNames As New Queue(Of String)
+    Private shown As Boolean
     Private WithEvents answerTimer As Windows.Forms.Timer
 
     ''' <summary>The default instance, which My.Forms keeps per thread: read it on the UI thread only.</summary>
@@ -40,8 +41,16 @@ Module Driver
             ready.WaitOne()
         End If
         OnUi(Sub()
+                 ' Each test starts from a new main window: the last one is closed (its
+                 ' confirmation answered) and My.Forms makes the next.
+                 If shown Then
+                     answers.Enqueue(DialogResult.OK)
+                     Main.Close()
+                 End If
+                 shown = True
                  Messages.Clear()
                  answers.Clear()
+                 fileNames.Clear()
                  answerTimer.Start()
                  Main.Show()
                  Main.Activate()
@@ -85,11 +94,27 @@ Module Driver
         Next
     End Sub
 
+    ''' <summary>Queues the file names for the next file dialogs; a dialog with none queued is cancelled.</summary>
+    Public Sub ChooseFile(ParamArray paths() As String)
+        For Each p In paths
+            fileNames.Enqueue(p)
+        Next
+    End Sub
+
     Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+            If Not f.Visible Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
+            ElseIf f.GetType().Name = "DialogForm" Then
+                ' Mono's file dialog: type the name into its file name box and press Save or Open.
+                If fileNames.Count = 0 Then
+                    f.DialogResult = DialogResult.Cancel
+                    Continue For
+                End If
+                f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = fileNames.Dequeue()
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
             End If
         Next
     End Sub
@@ -105,13 +130,30 @@ Module Driver
         Pause(50)
     End Sub
 
-    ''' <summary>Waits until the solve timer has stopped.</summary>
-    Public Sub WaitIdle(Optional seconds As Integer = 60)
+    ''' <summary>Waits until the solve timer has stopped and no dialog is open, twice in a row.</summary>
+    Public Sub WaitIdle(Optional seconds As Integer = 120)
         Dim limit = Now.AddSeconds(seconds)
-        Do
-            Pause(20)
-        Loop While OnUi(Function() Main.timeA.Enabled) AndAlso Now < limit
-        Pause()
+        Dim quiet = 0
+        Do While quiet < 2 AndAlso Now < limit
+            Pause(30)
+            Dim busy = OnUi(Function() Main.timeA.Enabled OrElse
+                                Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible AndAlso (f.GetType().Name = "MessageBoxForm" OrElse f.GetType().Name = "DialogForm")))
+            quiet = If(busy, 0, quiet + 1)
+        Loop
+    End Sub
+
+    ''' <summary>A new file name in a temporary folder.</summary>
+    Public Function TempFile(extension As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "dokuseki_" & Guid.NewGuid().ToString("N") & extension)
+    End Function
+
+    ''' <summary>Opens a puzzle (81 digits, 0 for empty) through File - Open, as a .sav file.</summary>
+    Public Sub OpenPuzzle(puzzle As String)
+        Dim f = TempFile(".sav")
+        IO.File.WriteAllText(f, String.Join(vbCrLf, Enumerable.Range(0, 9).Select(Function(i) puzzle.Substring(i * 9, 9))) & vbCrLf & vbCrLf)
+        ChooseFile(f)
+        Click(Function() Main.開くToolStripMenuItem)
+        WaitIdle()
     End Sub
 
     ''' <summary>Focuses a cell and sends the keys one by one, as a user types them.</summary>
