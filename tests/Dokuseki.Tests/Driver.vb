@@ -121,7 +121,12 @@ Module Driver
 
     ''' <summary>Clicks a control or menu item on the UI thread.</summary>
     Public Sub Click(target As Func(Of Button))
-        OnUi(Sub() target().PerformClick())
+        OnUi(Sub()
+                 ' A button on a tab page can be clicked only once its page is shown.
+                 Dim page = TryCast(target().Parent, TabPage)
+                 If page IsNot Nothing Then DirectCast(page.Parent, TabControl).SelectedTab = page
+                 target().PerformClick()
+             End Sub)
         Pause(50)
     End Sub
 
@@ -158,14 +163,41 @@ Module Driver
 
     ''' <summary>Focuses a cell and sends the keys one by one, as a user types them.</summary>
     Public Sub TypeKeys(keys As String, Optional col As Integer = 0, Optional row As Integer = 0)
-        OnUi(Function() Cell(col, row).Focus())
-        Pause(20)
+        FocusCell(col, row)
         For Each k In keys
             OnUi(Sub() SendKeys.Send(k.ToString()))
             Pause(10)
         Next
         Pause()
     End Sub
+
+    Public Sub FocusCell(col As Integer, row As Integer)
+        OnUi(Function() Cell(col, row).Focus())
+        Pause(30)
+    End Sub
+
+    ''' <summary>Sends one SendKeys sequence, such as {BACKSPACE}, to the focused control.</summary>
+    Public Sub Press(keys As String)
+        OnUi(Sub() SendKeys.Send(keys))
+        Pause(60)
+    End Sub
+
+    ''' <summary>The (column, row) of the focused cell, or Nothing.</summary>
+    Public Function FocusedCell() As Point?
+        Return OnUi(Function()
+                        For r = 0 To 8
+                            For c = 0 To 8
+                                If Cell(c, r).Focused Then Return New Point?(New Point(c, r))
+                            Next
+                        Next
+                        Return New Point?()
+                    End Function)
+    End Function
+
+    ''' <summary>The candidate window's text for a cell.</summary>
+    Public Function Candidates(col As Integer, row As Integer) As String
+        Return OnUi(Function() Dokuseki.My.MyProject.Forms.frmAble.AblePanel.GetControlFromPosition(col, row).Text)
+    End Function
 
     Public Function Cell(col As Integer, row As Integer) As TextBox
         Return Main.MainPanel.GetControlFromPosition(col, row)
