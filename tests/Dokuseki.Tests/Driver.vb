@@ -15,6 +15,7 @@ Module Driver
     Private ReadOnly answers As New Queue(Of DialogResult)
     Private ReadOnly fileNames As New Queue(Of String)
     Private shown As Boolean
+    Private ReadOnly answered As New HashSet(Of Form)
     Private WithEvents answerTimer As Windows.Forms.Timer
 
     ''' <summary>The default instance, which My.Forms keeps per thread: read it on the UI thread only.</summary>
@@ -103,7 +104,9 @@ Module Driver
 
     Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If Not f.Visible Then Continue For
+            ' A box closes only when its modal loop next looks, so answer each one once.
+            If Not f.Visible OrElse answered.Contains(f) Then Continue For
+            answered.Add(f)
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
