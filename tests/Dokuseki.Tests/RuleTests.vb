@@ -257,7 +257,7 @@ Public Class RuleTests
                    Assert.Equal("★★★ ★★★ ☆☆☆☆（中級問題）", rank(17))
                    Assert.Equal("★★★ ★★★ ★☆☆☆（上級問題）", rank(18))
                    Assert.Equal("★★★ ★★★ ★★★★＋＋（非常識難易度問題）", rank(31))
-                   Assert.NotEqual(rank(28), rank(18))
+                   Assert.Equal("★★★ ★★★ ★★★☆＋（上級問題）", rank(28))
                End Sub)
     End Sub
 
