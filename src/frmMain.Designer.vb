@@ -1499,7 +1499,7 @@ Partial Class frmMain
         Me.dgvResultLog.Name = "dgvResultLog"
         Me.dgvResultLog.ReadOnly = True
         Me.dgvResultLog.RowHeadersVisible = False
-        Me.dgvResultLog.RowTemplate.Height = 20
+        Me.dgvResultLog.RowTemplate.Height = 24
         Me.dgvResultLog.RowTemplate.ReadOnly = True
         Me.dgvResultLog.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         '
