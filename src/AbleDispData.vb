@@ -42,8 +42,8 @@ Public Class AbleDispData
             Next
         Next
 
-        solvTargetC = pGrid.getSolvTargetC
-        solvTargetR = pGrid.getSolvTargetR
+        solvTargetC = New List(Of Integer)(pGrid.getSolvTargetC)
+        solvTargetR = New List(Of Integer)(pGrid.getSolvTargetR)
         solvTargetPtn = pGrid.getSolvTargetPtn
     End Sub
     '複数盤面からの合成表示用

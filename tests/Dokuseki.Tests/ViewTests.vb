@@ -53,6 +53,17 @@ Public Class ViewTests
                 Assert.Equal(before + 1, OnUi(Function() Application.OpenForms.OfType(Of Dokuseki.frmAbleCopy).Count()))
                 Assert.Equal("Dokuseki -独析- copy " & (before + 1), OnUi(Function() copy.Text))
                 Assert.Equal(Candidates(2, 0), OnUi(Function() copy.AblePanel.GetControlFromPosition(2, 0).Text))
+                ' The copy is a snapshot: the next step clears the grid's highlight lists, and a
+                ' repaint of a copy made at a highlighted step still draws.
+                Click(Function() Main.btnNextStep)
+                WaitIdle()
+                Click(Function() Able.btnCopy)
+                Pause()
+                Click(Function() Main.btnNextStep)
+                WaitIdle()
+                OnUi(Sub() Application.OpenForms.OfType(Of Dokuseki.frmAbleCopy).Last().Refresh())
+                Pause()
+                Assert.Empty(Messages)
             End Sub)
     End Sub
 
