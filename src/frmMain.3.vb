@@ -137,6 +137,7 @@ Partial Public Class frmMain
                     (e.KeyCode = Windows.Forms.Keys.NumPad0) OrElse
                     (e.KeyCode = Windows.Forms.Keys.Delete)) Then
                 '[０]or[DEL]キー押下時
+                e.Handled = True
 
                 '入力確定入力パターンにより入力及びフォーカス移動
                 For cY As Integer = 0 To 8
