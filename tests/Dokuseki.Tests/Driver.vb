@@ -10,6 +10,7 @@ Imports System.Threading
 ''' </summary>
 Module Driver
     Private host As Control
+    Private uiThread As Thread
     ''' <summary>Texts of the message boxes answered so far, oldest first.</summary>
     Public Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of DialogResult)
@@ -29,17 +30,19 @@ Module Driver
     Public Sub Run(body As Action)
         If host Is Nothing Then
             Dim ready As New ManualResetEvent(False)
-            Dim th As New Thread(Sub()
+            uiThread = New Thread(Sub()
                                      host = New Control()
                                      host.CreateControl()
                                      answerTimer = New Windows.Forms.Timer With {.Interval = 20}
                                      ready.Set()
                                      Application.Run()
                                  End Sub)
-            th.SetApartmentState(ApartmentState.STA)
-            th.IsBackground = True
-            th.Start()
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
             ready.WaitOne()
+            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Finish
+            AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf Finish
         End If
         OnUi(Sub()
                  ' Each test starts from a new main window: the last one is closed (its
@@ -58,6 +61,20 @@ Module Driver
              End Sub)
         Pause()
         body()
+    End Sub
+
+    ''' <summary>Once the tests are done: disposes the windows they opened, which asks nothing, and ends
+    ''' the UI thread's loop, so that the test host can exit.</summary>
+    Private Sub Finish(sender As Object, e As EventArgs)
+        If Not uiThread.IsAlive Then Return
+        host.Invoke(Sub()
+                        answerTimer.Stop()
+                        For Each f In Application.OpenForms.Cast(Of Form).ToArray()
+                            f.Dispose()
+                        Next
+                        Application.ExitThread()
+                    End Sub)
+        uiThread.Join(5000)
     End Sub
 
     ''' <summary>Runs action on the UI thread and waits for it.</summary>
@@ -164,14 +181,32 @@ Module Driver
         WaitIdle()
     End Sub
 
-    ''' <summary>Focuses a cell and sends the keys one by one, as a user types them.</summary>
+    ''' <summary>Focuses a cell and sends the keys one by one, as a user types them, each once the last
+    ''' has taken effect: a digit moves the focus on, but in a cell that holds an x or o note it
+    ''' is added to the text, as x and o are.</summary>
     Public Sub TypeKeys(keys As String, Optional col As Integer = 0, Optional row As Integer = 0)
         FocusCell(col, row)
         For Each k In keys
+            Dim at = FocusedCell().Value
+            Dim before = OnUi(Function() Cell(at.X, at.Y).Text)
+            Dim moves = Char.IsDigit(k) AndAlso Not (before.StartsWith("x") OrElse before.StartsWith("o"))
             OnUi(Sub() SendKeys.Send(k.ToString()))
-            Pause(10)
+            Eventually(Sub() Assert.True(If(moves, Not at.Equals(FocusedCell()), OnUi(Function() Cell(at.X, at.Y).Text) <> before), "typed " & k))
         Next
-        Pause()
+    End Sub
+
+    ''' <summary>Runs the assertions until they pass, or once more after five seconds, for effects that
+    ''' come through the message loop: keys, and the focus moves and windows they cause.</summary>
+    Public Sub Eventually(assertions As Action)
+        Dim limit = Now.AddSeconds(5)
+        Do
+            Try
+                assertions()
+                Return
+            Catch ex As Exception When Now < limit
+                Pause(20)
+            End Try
+        Loop
     End Sub
 
     Public Sub FocusCell(col As Integer, row As Integer)
@@ -179,10 +214,10 @@ Module Driver
         Pause(30)
     End Sub
 
-    ''' <summary>Sends one SendKeys sequence, such as {BACKSPACE}, to the focused control.</summary>
+    ''' <summary>Sends one SendKeys sequence, such as {BACKSPACE}, to the focused control; its effect is
+    ''' awaited with Eventually.</summary>
     Public Sub Press(keys As String)
         OnUi(Sub() SendKeys.Send(keys))
-        Pause(60)
     End Sub
 
     ''' <summary>The (column, row) of the focused cell, or Nothing.</summary>

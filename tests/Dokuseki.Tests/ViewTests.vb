@@ -72,7 +72,8 @@ Public Class ViewTests
         Run(Sub()
                 FocusCell(0, 0)
                 Press("^g")
-                Dim gobi = OnUi(Function() Application.OpenForms.OfType(Of Dokuseki.frmGobi).Single())
+                Dim gobi As Dokuseki.frmGobi = Nothing
+                Eventually(Sub() gobi = OnUi(Function() Application.OpenForms.OfType(Of Dokuseki.frmGobi).Single()))
                 Assert.Equal("100", OnUi(Function() gobi.txtEndOverNum.Text))
                 OnUi(Sub()
                          gobi.txtGobi.Text = "にゃ"
