@@ -31,12 +31,12 @@ Module Driver
         If host Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             uiThread = New Thread(Sub()
-                                     host = New Control()
-                                     host.CreateControl()
-                                     answerTimer = New Windows.Forms.Timer With {.Interval = 20}
-                                     ready.Set()
-                                     Application.Run()
-                                 End Sub)
+                                      host = New Control()
+                                      host.CreateControl()
+                                      answerTimer = New Windows.Forms.Timer With {.Interval = 20}
+                                      ready.Set()
+                                      Application.Run()
+                                  End Sub)
             uiThread.SetApartmentState(ApartmentState.STA)
             uiThread.IsBackground = True
             uiThread.Start()
