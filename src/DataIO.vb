@@ -70,7 +70,7 @@ Module DataIO
                         For k As Integer = 1 To 9
                             Dim be_ineq As Boolean = True
                             For m As Integer = 1 To (pTextValue.Length - 1)
-                                If k = pTextValue.Substring(m, 1) Then
+                                If k = TypeChanger.fVntToInt(pTextValue.Substring(m, 1)) Then
                                     be_ineq = False
                                     Exit For
                                 End If

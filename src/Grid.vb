@@ -110,12 +110,13 @@ Public Class Grid
     End Sub
 
     ''' <summary>
-    ''' Sets the fix flag on every cell. Values and able flags are not touched.
+    ''' Gives every cell back the able and fix flags of its value: all nine candidates for an
+    ''' empty cell, only its own digit and fix for a filled one. Values are not touched.
     ''' </summary>
     Sub sResetAble()
         For c1 As Integer = 0 To 8
             For r1 As Integer = 0 To 8
-                Me.getCell(c1, r1).setFix(True)
+                Me.getCell(c1, r1).setValue(Me.getCell(c1, r1).getValue)
             Next
         Next
     End Sub

@@ -341,6 +341,7 @@ Partial Public Class frmMain
         If bfrQuestionErrorChecker.fOverlapChk() = False Then
             MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_NO_ANS), MsgBoxStyle.Critical)
             sEnableOn()
+            isCal = False
             Exit Sub
         End If
 

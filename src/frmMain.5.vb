@@ -208,7 +208,7 @@ Partial Public Class frmMain
             ' With an empty history there is nothing to step back to.
             If bfrStepGrids.Count = 0 Then
                 Exit Sub
-            ElseIf bfrStepIdx = bfrStepGrids.Count - 2 Then
+            ElseIf bfrStepIdx >= bfrStepGrids.Count - 2 Then
                 Exit Sub
             End If
 

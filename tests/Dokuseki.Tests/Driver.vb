@@ -46,8 +46,10 @@ Module Driver
         End If
         OnUi(Sub()
                  ' Each test starts from a new main window: the last one is closed (its
-                 ' confirmation answered) and My.Forms makes the next.
+                 ' confirmation answered, not by an answer the last test left) and My.Forms makes
+                 ' the next.
                  If shown Then
+                     answers.Clear()
                      answers.Enqueue(DialogResult.OK)
                      Main.Close()
                  End If

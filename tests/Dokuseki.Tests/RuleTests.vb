@@ -300,9 +300,11 @@ Public Class RuleTests
                    g.getCell(0, 0).getCellStyle().getTextBox().Text = "x47"
                    g.getCell(1, 0).getCellStyle().getTextBox().Text = "o12"
                    g.getCell(2, 0).getCellStyle().getTextBox().Text = "x"
+                   g.getCell(3, 0).getCellStyle().getTextBox().Text = "o1 2"
                    DataIO.sInput(g)
                    Assert.Equal("1235689", Cands(g, 0, 0))
                    Assert.Equal("12", Cands(g, 1, 0))
+                   Assert.Equal("12", Cands(g, 3, 0))
                    Assert.Equal("", g.getCell(2, 0).getCellStyle().getTextBox().Text)
                    Assert.Equal("x47", g.getCell(0, 0).getOmitDropStr())
                    ' Writing back shows the note, not a digit.

@@ -209,10 +209,16 @@ Public Class SolveTests
                 OpenPuzzle(Easy)
                 Dim screens As New List(Of String)
                 For i = 1 To 4
-                    Click(Function() Main.btnNextStep)
+                    ' The first Back comes while the first step is still pending, with one grid in
+                    ' the history, and does nothing.
+                    OnUi(Sub()
+                             Main.btnNextStep.PerformClick()
+                             If i = 1 Then Main.btnBfrAft.PerformClick()
+                         End Sub)
                     WaitIdle()
                     screens.Add(Screen())
                 Next
+                Assert.Empty(Messages)
                 Click(Function() Main.btnBfrAft)
                 Assert.Equal(screens(2), Screen())
                 Click(Function() Main.btnBfrAft)

@@ -47,16 +47,15 @@ Public Class StartTests
                 Dim log = OnUi(Function() Dokuseki.DataIO.getErrLogAddress())
                 Assert.Equal("Dokuseki_ErrLog.txt", Path.GetFileName(log))
                 If File.Exists(log) Then File.Delete(log)
-                OpenPuzzle(Easy)
-                ' Back while the first step is still pending: the history holds one grid only.
-                OnUi(Sub()
-                         Main.btnNextStep.PerformClick()
-                         Main.btnBfrAft.PerformClick()
-                     End Sub)
+                ' A save file whose note record names no cell.
+                Dim f = TempFile(".sav")
+                File.WriteAllText(f, String.Join(vbCrLf, Enumerable.Range(0, 9).Select(Function(i) Easy.Substring(i * 9, 9))) & vbCrLf & vbCrLf & "*ab1x4" & vbCrLf)
+                ChooseFile(f)
+                Click(Function() Main.開くToolStripMenuItem)
                 WaitIdle()
                 Assert.StartsWith("エラーが発生しました。", Messages.First())
                 Assert.Contains(log, Messages.First())
-                Assert.Contains("btnBfrAft_Click", File.ReadAllText(log))
+                Assert.Contains("fOpenText", File.ReadAllText(log))
             End Sub)
     End Sub
 End Class
