@@ -174,10 +174,11 @@ Module Driver
         Return IO.Path.Combine(IO.Path.GetTempPath(), "dokuseki_" & Guid.NewGuid().ToString("N") & extension)
     End Function
 
-    ''' <summary>Opens a puzzle (81 digits, 0 for empty) through File - Open, as a .sav file.</summary>
-    Public Sub OpenPuzzle(puzzle As String)
+    ''' <summary>Opens a puzzle (81 digits, 0 for empty) through File - Open, as a .sav file, with
+    ''' notes written after it as its note records.</summary>
+    Public Sub OpenPuzzle(puzzle As String, Optional notes As String = "")
         Dim f = TempFile(".sav")
-        IO.File.WriteAllText(f, String.Join(vbCrLf, Enumerable.Range(0, 9).Select(Function(i) puzzle.Substring(i * 9, 9))) & vbCrLf & vbCrLf)
+        IO.File.WriteAllText(f, String.Join(vbCrLf, Enumerable.Range(0, 9).Select(Function(i) puzzle.Substring(i * 9, 9))) & vbCrLf & vbCrLf & notes)
         ChooseFile(f)
         Click(Function() Main.開くToolStripMenuItem)
         WaitIdle()

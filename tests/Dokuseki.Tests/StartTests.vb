@@ -48,11 +48,7 @@ Public Class StartTests
                 Assert.Equal("Dokuseki_ErrLog.txt", Path.GetFileName(log))
                 If File.Exists(log) Then File.Delete(log)
                 ' A save file whose note record names no cell.
-                Dim f = TempFile(".sav")
-                File.WriteAllText(f, String.Join(vbCrLf, Enumerable.Range(0, 9).Select(Function(i) Easy.Substring(i * 9, 9))) & vbCrLf & vbCrLf & "*ab1x4" & vbCrLf)
-                ChooseFile(f)
-                Click(Function() Main.開くToolStripMenuItem)
-                WaitIdle()
+                OpenPuzzle(Easy, "*ab1x4" & vbCrLf)
                 Assert.StartsWith("エラーが発生しました。", Messages.First())
                 Assert.Contains(log, Messages.First())
                 Assert.Contains("fOpenText", File.ReadAllText(log))
