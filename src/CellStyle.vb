@@ -9,6 +9,10 @@ Public Class CellStyle
     Private baseBackColor As System.Drawing.Color
     Private baseForeColor As System.Drawing.Color
     Private dropForeColor As System.Drawing.Color
+    ' The two sizes setOmitFontSize switches between, made once for all cells, so that a refresh
+    ' makes no font and leaves none to the finalizer.
+    Private Shared ReadOnly normalFont As New System.Drawing.Font("Arial", 14)
+    Private Shared ReadOnly omitFont As New System.Drawing.Font("Arial", 8)
 #End Region
 
 #Region "コンストラクタ"
@@ -64,9 +68,9 @@ Public Class CellStyle
     ''' </summary>
     Public Sub setOmitFontSize(ByVal flg As Boolean)
         If flg Then
-            Me.textBox.Font = New System.Drawing.Font("Arial", 8)
+            Me.textBox.Font = omitFont
         Else
-            Me.textBox.Font = New System.Drawing.Font("Arial", 14)
+            Me.textBox.Font = normalFont
         End If
     End Sub
     Public Function getTextBox() As TextBox

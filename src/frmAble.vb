@@ -14,6 +14,17 @@ Public Class frmAble
     Private gAbleDispData As AbleDispData
 
     ''' <summary>
+    ''' The label fonts and cell brushes, made once and shared by every cell here and in the copies,
+    ''' so that a refresh or repaint makes none and leaves none to the finalizer.
+    ''' </summary>
+    Friend Shared ReadOnly fontNormal As New Font("Arial", 14)
+    Friend Shared ReadOnly fontLarge As New Font("Arial", 16)
+    Friend Shared ReadOnly fontSmall As New Font("Arial", 7)
+    Friend Shared ReadOnly brushGrey As New SolidBrush(Color.FromArgb(255, 50, 50, 50))
+    Friend Shared ReadOnly brushBlack As New SolidBrush(Color.FromArgb(255, 0, 0, 0))
+    Friend Shared ReadOnly brushTarget As New SolidBrush(Color.FromArgb(255, 100, 100, 0))
+
+    ''' <summary>
     ''' The flag is false while this window is closed. sAbleDisp uses it to decide between building
     ''' the 81 labels and only refreshing them.
     ''' </summary>
@@ -27,7 +38,7 @@ Public Class frmAble
 
     Public Sub sAbleDisp(ByVal pAbleDispData As AbleDispData)
 
-        Dim ca1 As Font = New Font("Arial", 14) '通常表示用
+        Dim ca1 As Font = fontNormal '通常表示用
         Dim cColor As Color
         cColor = New Color
 
@@ -84,27 +95,27 @@ Public Class frmAble
                 If pAbleDispData.getMode(j, i) = 1 Then '単候補
 
                     cColor = Color.FromArgb(150, 255, 255)
-                    ca1 = New Font("Arial", 16)
+                    ca1 = fontLarge
 
                 ElseIf pAbleDispData.getMode(j, i) = 2 Then '最終確定候補
 
                     cColor = Color.White
-                    ca1 = New Font("Arial", 16)
+                    ca1 = fontLarge
 
                 ElseIf pAbleDispData.getMode(j, i) = 3 Then '不可能候補
 
                     cColor = Color.Pink
-                    ca1 = New Font("Arial", 7)
+                    ca1 = fontSmall
 
                 ElseIf pAbleDispData.getMode(j, i) = 12 Then '単候補＋確定
 
                     cColor = Color.Red
-                    ca1 = New Font("Arial", 16)
+                    ca1 = fontLarge
 
                 ElseIf pAbleDispData.getMode(j, i) = 13 Then '確定＋不可能候補群
 
                     cColor = Color.Red
-                    ca1 = New Font("Arial", 7)
+                    ca1 = fontSmall
 
                 End If
 
@@ -146,16 +157,16 @@ Public Class frmAble
             Case 0, 1, 2, 6, 7, 8
                 Select Case e.Row
                     Case 3, 4, 5
-                        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 50, 50, 50)), e.CellBounds)
+                        e.Graphics.FillRectangle(brushGrey, e.CellBounds)
                     Case Else
-                        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 0, 0, 0)), e.CellBounds)
+                        e.Graphics.FillRectangle(brushBlack, e.CellBounds)
                 End Select
             Case Else
                 Select Case e.Row
                     Case 0, 1, 2, 6, 7, 8
-                        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 50, 50, 50)), e.CellBounds)
+                        e.Graphics.FillRectangle(brushGrey, e.CellBounds)
                     Case Else
-                        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 0, 0, 0)), e.CellBounds)
+                        e.Graphics.FillRectangle(brushBlack, e.CellBounds)
                 End Select
         End Select
 
@@ -163,25 +174,25 @@ Public Class frmAble
         If Me.solvTargetPtn = "複" Then
             ' Every pairing of a listed column with a listed row.
             If Me.solvTargetC.Contains(e.Column) AndAlso Me.solvTargetR.Contains(e.Row) Then
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 100, 100, 0)), e.CellBounds)
+                e.Graphics.FillRectangle(brushTarget, e.CellBounds)
             End If
         ElseIf Me.solvTargetPtn = "単" Then
             For i As Integer = 0 To Me.solvTargetC.Count - 1
                 ' Pairs by index, so solvTargetR needs at least as many entries as solvTargetC.
                 If Me.solvTargetC(i) = e.Column AndAlso Me.solvTargetR(i) = e.Row Then
-                    e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 100, 100, 0)), e.CellBounds)
+                    e.Graphics.FillRectangle(brushTarget, e.CellBounds)
                 End If
             Next
         ElseIf Me.solvTargetPtn = "c" Then
             For i As Integer = 0 To Me.solvTargetC.Count - 1
                 If Me.solvTargetC(i) = e.Column Then
-                    e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 100, 100, 0)), e.CellBounds)
+                    e.Graphics.FillRectangle(brushTarget, e.CellBounds)
                 End If
             Next
         ElseIf Me.solvTargetPtn = "r" Then
             For i As Integer = 0 To Me.solvTargetR.Count - 1
                 If Me.solvTargetR(i) = e.Row Then
-                    e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 100, 100, 0)), e.CellBounds)
+                    e.Graphics.FillRectangle(brushTarget, e.CellBounds)
                 End If
             Next
         ElseIf Me.solvTargetPtn = "b" Then
@@ -190,7 +201,7 @@ Public Class frmAble
             bl = New Block(Me.solvTargetC(0))
             For i As Integer = 0 To 8
                 If e.Column = bl.GetColByMk(i) AndAlso e.Row = bl.GetRowByMk(i) Then
-                    e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 100, 100, 0)), e.CellBounds)
+                    e.Graphics.FillRectangle(brushTarget, e.CellBounds)
                 End If
             Next
         End If

@@ -62,7 +62,7 @@ Public Class frmAbleCopy
         '-----------------------------
         '表示文字用フォント・色の定義
         '-----------------------------
-        Dim font As New System.Drawing.Font("Arial", 14)
+        Dim font As System.Drawing.Font = frmAble.fontNormal
         ' A mode outside 1, 2, 3, 12 and 13 keeps the colour and font of the previous cell; for
         ' the first cell that is an empty Color and Arial 14.
         Dim viewColor As New System.Drawing.Color
@@ -134,27 +134,27 @@ Public Class frmAbleCopy
                 '部分一致確定
                 If pAbleDispData.getMode(i, j) = 1 Then
                     viewColor = System.Drawing.Color.FromArgb(&H96, &HFF, &HFF)
-                    font = New System.Drawing.Font("Arial", 16)
+                    font = frmAble.fontLarge
 
                     '全一致確定（単）
                 ElseIf pAbleDispData.getMode(i, j) = 2 Then
                     viewColor = System.Drawing.Color.White
-                    font = New System.Drawing.Font("Arial", 16)
+                    font = frmAble.fontLarge
 
                     '候補
                 ElseIf pAbleDispData.getMode(i, j) = 3 Then
                     viewColor = System.Drawing.Color.Pink
-                    font = New System.Drawing.Font("Arial", 7)
+                    font = frmAble.fontSmall
 
                     '部分一致確定(判定)
                 ElseIf pAbleDispData.getMode(i, j) = 12 Then
                     viewColor = System.Drawing.Color.Red
-                    font = New System.Drawing.Font("Arial", 16)
+                    font = frmAble.fontLarge
 
                     '全一致確定（単）(判定)
                 ElseIf pAbleDispData.getMode(i, j) = 13 Then
                     viewColor = System.Drawing.Color.Red
-                    font = New System.Drawing.Font("Arial", 7)
+                    font = frmAble.fontSmall
 
                 End If
 
@@ -205,12 +205,12 @@ Public Class frmAbleCopy
                     Case 3, 4, 5
                         'グレー
                         e.Graphics.FillRectangle( _
-                            New SolidBrush(Color.FromArgb(255, 50, 50, 50)) _
+                            frmAble.brushGrey _
                             , e.CellBounds)
                     Case Else
                         '黒
                         e.Graphics.FillRectangle( _
-                            New SolidBrush(Color.FromArgb(255, 0, 0, 0)) _
+                            frmAble.brushBlack _
                             , e.CellBounds)
                 End Select
 
@@ -220,12 +220,12 @@ Public Class frmAbleCopy
                     Case 0, 1, 2, 6, 7, 8
                         'グレー
                         e.Graphics.FillRectangle( _
-                            New SolidBrush(Color.FromArgb(255, 50, 50, 50)) _
+                            frmAble.brushGrey _
                             , e.CellBounds)
                     Case Else
                         '黒
                         e.Graphics.FillRectangle( _
-                            New SolidBrush(Color.FromArgb(255, 0, 0, 0)) _
+                            frmAble.brushBlack _
                             , e.CellBounds)
                 End Select
         End Select
@@ -238,7 +238,7 @@ Public Class frmAbleCopy
             ' with C = {1, 4} and R = {2}, cells (1,2) and (4,2) are filled.
             If solvTargetC.Contains(e.Column) AndAlso solvTargetR.Contains(e.Row) Then
                 e.Graphics.FillRectangle( _
-                    New SolidBrush(Color.FromArgb(255, 100, 100, 0)) _
+                    frmAble.brushTarget _
                     , e.CellBounds)
             End If
 
@@ -249,7 +249,7 @@ Public Class frmAbleCopy
                 ' as solvTargetC.
                 If solvTargetC(i) = e.Column AndAlso solvTargetR(i) = e.Row Then
                     e.Graphics.FillRectangle( _
-                        New SolidBrush(Color.FromArgb(255, 100, 100, 0)) _
+                        frmAble.brushTarget _
                         , e.CellBounds)
                 End If
             Next
@@ -258,7 +258,7 @@ Public Class frmAbleCopy
             For i As Integer = 0 To solvTargetC.Count - 1
                 If solvTargetC(i) = e.Column Then
                     e.Graphics.FillRectangle( _
-                        New SolidBrush(Color.FromArgb(255, 100, 100, 0)) _
+                        frmAble.brushTarget _
                         , e.CellBounds)
                 End If
             Next
@@ -267,7 +267,7 @@ Public Class frmAbleCopy
             For i As Integer = 0 To solvTargetR.Count - 1
                 If solvTargetR(i) = e.Row Then
                     e.Graphics.FillRectangle( _
-                        New SolidBrush(Color.FromArgb(255, 100, 100, 0)) _
+                        frmAble.brushTarget _
                         , e.CellBounds)
                 End If
             Next
@@ -281,7 +281,7 @@ Public Class frmAbleCopy
             For i As Integer = 0 To 8
                 If e.Column = targetBlk.GetColByMk(i) AndAlso e.Row = targetBlk.GetRowByMk(i) Then
                     e.Graphics.FillRectangle( _
-                        New SolidBrush(Color.FromArgb(255, 100, 100, 0)) _
+                        frmAble.brushTarget _
                         , e.CellBounds)
                 End If
             Next
