@@ -9,8 +9,8 @@ Public Class CellStyle
     Private baseBackColor As System.Drawing.Color
     Private baseForeColor As System.Drawing.Color
     Private dropForeColor As System.Drawing.Color
-    ' The two sizes setOmitFontSize switches between, made once for all cells, so that a refresh
-    ' makes no font and leaves none to the finalizer.
+    ' The two sizes a cell shows (setOmitFontSize switches between them), made once for all cells,
+    ' so that neither a new grid nor a refresh makes a font and leaves it to the finalizer.
     Private Shared ReadOnly normalFont As New System.Drawing.Font("Arial", 14)
     Private Shared ReadOnly omitFont As New System.Drawing.Font("Arial", 8)
 #End Region
@@ -18,7 +18,7 @@ Public Class CellStyle
 #Region "コンストラクタ"
     Public Sub New(ByVal i As Integer, ByVal j As Integer, ByVal blockNumber As Integer)
 
-        Dim font As New System.Drawing.Font("Arial", 14)
+        Dim font As System.Drawing.Font = normalFont
         Dim sz As New System.Drawing.Size()
         Me.textBox = New TextBox()
 
