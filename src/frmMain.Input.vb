@@ -408,10 +408,9 @@ Partial Public Class frmMain
                     Dim tb As TextBox = mainGrid.getCell(cX, cY).getCellStyle().getTextBox()
                     If (tb.Focused) Then
 
-                        ' 38, 40, 39 and 37 are the values of Keys.Up, Keys.Down, Keys.Right and
-                        ' Keys.Left. Arrow moves wrap within the same column or row, unlike Tab,
-                        ' which goes on to the next row.
-                        If (arrowKey = 38) Then
+                        ' Arrow moves wrap within the same column or row, unlike Tab, which goes
+                        ' on to the next row.
+                        If (arrowKey = Windows.Forms.Keys.Up) Then
                             '↑キー
                             If (cY = 0) Then
                                 mainGrid.getCell(cX, 8).getCellStyle().getTextBox().Focus()
@@ -419,7 +418,7 @@ Partial Public Class frmMain
                                 mainGrid.getCell(cX, cY - 1).getCellStyle().getTextBox().Focus()
                             End If
 
-                        ElseIf (arrowKey = 40) Then
+                        ElseIf (arrowKey = Windows.Forms.Keys.Down) Then
                             '↓キー
                             If (cY = 8) Then
                                 mainGrid.getCell(cX, 0).getCellStyle().getTextBox().Focus()
@@ -427,7 +426,7 @@ Partial Public Class frmMain
                                 mainGrid.getCell(cX, cY + 1).getCellStyle().getTextBox().Focus()
                             End If
 
-                        ElseIf (arrowKey = 39) Then
+                        ElseIf (arrowKey = Windows.Forms.Keys.Right) Then
                             '→キー
                             If (cX = 8) Then
                                 mainGrid.getCell(0, cY).getCellStyle().getTextBox().Focus()
@@ -435,7 +434,7 @@ Partial Public Class frmMain
                                 mainGrid.getCell(cX + 1, cY).getCellStyle().getTextBox().Focus()
                             End If
 
-                        ElseIf (arrowKey = 37) Then
+                        ElseIf (arrowKey = Windows.Forms.Keys.Left) Then
                             '←キー
                             If (cX = 0) Then
                                 mainGrid.getCell(8, cY).getCellStyle().getTextBox().Focus()

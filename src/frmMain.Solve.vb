@@ -126,9 +126,9 @@ Partial Public Class frmMain
             ' technique did anything, and AbleDispData uses it as the earlier grid.
             subGrid = New Grid(mainGrid)
 
-            ' The range 1 to 17 goes to the value-fixing branch, whose Select has 17 arms; every
-            ' other order value runs a candidate-elimination step.
-            If nextSolution < 1 OrElse nextSolution > 17 Then
+            ' The range NUM_FULLHOUSE to NUM_MASUMI goes to the value-fixing branch; every other
+            ' order value runs a candidate-elimination step.
+            If nextSolution < SOLV_ORDER.NUM_FULLHOUSE OrElse nextSolution > SOLV_ORDER.NUM_MASUMI Then
                 Dim bfrAbleFixer As New AbleFixer(mainGrid, gPia)
 
                 bfrAbleFixer.setBfrStepIdx(bfrStepGrids.Count)
@@ -306,9 +306,9 @@ Partial Public Class frmMain
                     timeA.Enabled = True
                 ElseIf isSemiAuto = True Then
                     ' Semi-auto keeps running only while the step just applied had an order value
-                    ' from 0 to 17. Any other successful step stops the timer and, with mnuEdit
-                    ' checked, shows the candidate view.
-                    If 0 <= bfrNextSolution AndAlso bfrNextSolution <= 17 Then
+                    ' from ABLE_SCOPE to NUM_MASUMI. Any other successful step stops the timer and,
+                    ' with mnuEdit checked, shows the candidate view.
+                    If SOLV_ORDER.ABLE_SCOPE <= bfrNextSolution AndAlso bfrNextSolution <= SOLV_ORDER.NUM_MASUMI Then
                         timeA.Enabled = True
                     Else                    '2008/7/17 START-END追加
                         If mnuEdit.Checked = True Then              '2008/7/31 追加
@@ -378,14 +378,13 @@ Partial Public Class frmMain
             MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_FINISH) & vbCr & vbCr & diff.getMsgDifficulty, MsgBoxStyle.Information)
         Else
             If chkZ.Checked = True Then '2008/7/17 START-END追加条件
-                Dim bfrResult As String
+                Dim bfrResult As MsgBoxResult
 
                 If chkMesAss.Checked = True Then
                     bfrResult = MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_BFR_ASS), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)
                 Else
-                    ' 1 equals MsgBoxResult.Ok, so skipping the confirmation behaves like pressing
-                    ' OK.
-                    bfrResult = 1
+                    ' Skipping the confirmation behaves like pressing OK.
+                    bfrResult = MsgBoxResult.Ok
                 End If
 
                 If bfrResult = MsgBoxResult.Ok Then
@@ -506,7 +505,7 @@ Partial Public Class frmMain
                     frmAble.TopMost = (常に手前ToolStripMenuItem.Checked)
                 End If
 
-                diff.setPoint(31)
+                diff.setPoint(SOLV_ORDER.ABLE_END)
 
                 MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_FINISH) & vbCr & vbCr & diff.getMsgDifficulty, MsgBoxStyle.Information)
 
