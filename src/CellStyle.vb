@@ -18,8 +18,6 @@ Public Class CellStyle
 #Region "コンストラクタ"
     Public Sub New(ByVal i As Integer, ByVal j As Integer, ByVal blockNumber As Integer)
 
-        Dim font As System.Drawing.Font = normalFont
-        Dim sz As New System.Drawing.Size()
         Me.textBox = New TextBox()
 
         ' Block numbers alternate parity across the 3x3 layout (0, 2, 4, 6, 8 black; 1, 3, 5, 7
@@ -36,7 +34,7 @@ Public Class CellStyle
         Me.textBox.Height = 40
         Me.textBox.Width = 40
         Me.textBox.ForeColor = System.Drawing.Color.White
-        Me.textBox.Font = font
+        Me.textBox.Font = normalFont
         Me.textBox.ImeMode = Windows.Forms.ImeMode.Disable
         Me.textBox.TextAlign = HorizontalAlignment.Center
 

@@ -443,7 +443,6 @@ Module DataIO
                 pSW.Close()
             End If
 
-            pErrStr = ""
             pErrStr = TypeChanger.GetMsgStr(My.Resources.MSG_OTHER_ERR) & vbCr & vbCr & "エラーログ出力アドレス" & vbCr & getErrLogAddress()
 
             MsgBox(pErrStr, MsgBoxStyle.Critical)

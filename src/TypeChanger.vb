@@ -83,9 +83,8 @@ Module TypeChanger
         Dim vMsg As String
         Dim vMsgs As String()
 
-        ' The cast passes prm as the argument array itself, so prm(0) fills {0}, prm(1) fills {1},
-        ' and so on.
-        vMsg = String.Format(pLogFormat, CType(prm, Object()))
+        ' prm(0) fills {0}, prm(1) fills {1}, and so on.
+        vMsg = String.Format(pLogFormat, prm)
         ' Text before the first # goes to column 0 and text after it goes to column 1. Text after
         ' a second # is not shown.
         vMsgs = vMsg.Split("#"c)

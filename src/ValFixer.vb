@@ -79,10 +79,8 @@ Public Class ValFixer
     ''' </summary>
     ''' <param name="pBfrStepIdx">設定するインデックス</param>
     ''' <remarks>ログ保存時に使用</remarks>
-    Public Sub SetBfrStepIdx(ByVal pBfrStepIdx As String)
-        ' CInt throws InvalidCastException for a non-numeric string and rounds half to even, so
-        ' "2.5" becomes 2.
-        bfrStepIdx = CInt(pBfrStepIdx)
+    Public Sub SetBfrStepIdx(ByVal pBfrStepIdx As Integer)
+        bfrStepIdx = pBfrStepIdx
     End Sub
 
     ''' <summary>
@@ -96,7 +94,6 @@ Public Class ValFixer
         ' placed by an earlier pass.
         Dim pos As Integer = 0
         Dim ablVals(8) As Integer
-        Dim grid As Grid = gGrid
 
         ' The block pass runs only when the block rule is on.
         If gPia.block Then
@@ -109,7 +106,7 @@ Public Class ValFixer
             Dim block As Block
             For i = 0 To 8
                 ' 9 means every cell of the block is fixed, so there is nothing to fill.
-                If grid.fixB(i) = 9 Then
+                If gGrid.fixB(i) = 9 Then
                     Continue For
                 End If
                 unAblCnt = 0
@@ -120,7 +117,7 @@ Public Class ValFixer
                     For k = 0 To 2
                         Dim col As Integer = block.getCol(j)
                         Dim row As Integer = block.getRow(k)
-                        If grid.getCell(col, row).getFix() = False Then
+                        If gGrid.getCell(col, row).getFix() = False Then
                             unAblCnt += 1
                             ' Keeps the first empty cell found. When the count ends at 1 it is the
                             ' only one.
@@ -138,7 +135,7 @@ Public Class ValFixer
                 Next
                 ' Stores the number of fixed cells, so two empty cells give 7. sValFixBlocken
                 ' filters blocks on this value.
-                grid.fixB(i) = 9 - unAblCnt
+                gGrid.fixB(i) = 9 - unAblCnt
                 If unAblCnt = 1 Then
                     Dim l, m As Integer
                     For l = 0 To 2
@@ -148,7 +145,7 @@ Public Class ValFixer
                             End If
                             ' Strikes each of the other eight values from the empty cell's
                             ' candidates.
-                            grid.getCell(setCol, setRow).setAble(grid.getCell(block.getCol(l), block.getRow(m)).getValue(), False)
+                            gGrid.getCell(setCol, setRow).setAble(gGrid.getCell(block.getCol(l), block.getRow(m)).getValue(), False)
                         Next
                     Next
 
@@ -156,10 +153,10 @@ Public Class ValFixer
                     ' means the remaining digit was already excluded. More than one means the
                     ' other eight cells do not hold eight different digits. Both cases are
                     ' reported as no answer.
-                    pos = Counter.fGetAblVal(ablVals, grid.getCell(setCol, setRow))
+                    pos = Counter.fGetAblVal(ablVals, gGrid.getCell(setCol, setRow))
                     If pos = 1 Then
-                        grid.getCell(setCol, setRow).setValue(ablVals(0))
-                        grid.fixB(i) = 9
+                        gGrid.getCell(setCol, setRow).setValue(ablVals(0))
+                        gGrid.fixB(i) = 9
 
                         If isAssume = False Then
                             '解析=ログ表示
@@ -192,7 +189,7 @@ Public Class ValFixer
 
         ' The column pass runs even without the block rule.
         For i = 0 To 8
-            If grid.fixC(i) = 9 Then
+            If gGrid.fixC(i) = 9 Then
                 Continue For
             End If
             unAblCntForCol = 0
@@ -200,7 +197,7 @@ Public Class ValFixer
             unAblRForCol = 0
 
             For j = 0 To 8
-                If grid.getCell(i, j).getFix() = False Then
+                If gGrid.getCell(i, j).getFix() = False Then
                     unAblCntForCol += 1
                     If unAblCntForCol = 1 Then
                         ' Row index of the first empty cell. getCell takes the column first.
@@ -208,19 +205,19 @@ Public Class ValFixer
                     End If
                 End If
             Next
-            grid.fixC(i) = 9 - unAblCntForCol
+            gGrid.fixC(i) = 9 - unAblCntForCol
             If unAblCntForCol = 1 Then
                 Dim m As Integer
                 For m = 0 To 8
                     If m = unAblRForCol Then
                         Continue For
                     End If
-                    grid.getCell(i, unAblRForCol).setAble(grid.getCell(i, m).getValue(), False)
+                    gGrid.getCell(i, unAblRForCol).setAble(gGrid.getCell(i, m).getValue(), False)
                 Next
-                pos = Counter.fGetAblVal(ablVals, grid.getCell(i, unAblRForCol))
+                pos = Counter.fGetAblVal(ablVals, gGrid.getCell(i, unAblRForCol))
                 If pos = 1 Then
-                    grid.getCell(i, unAblRForCol).setValue(ablVals(0))
-                    grid.fixC(i) = 9
+                    gGrid.getCell(i, unAblRForCol).setValue(ablVals(0))
+                    gGrid.fixC(i) = 9
 
                     If isAssume = False Then
                         '解析=ログ表示
@@ -241,7 +238,7 @@ Public Class ValFixer
         Next
 
         For i = 0 To 8
-            If grid.fixR(i) = 9 Then
+            If gGrid.fixR(i) = 9 Then
                 Continue For
             End If
             fixedForRowCntForVal = 0
@@ -249,27 +246,27 @@ Public Class ValFixer
             unAblCForRow = 0
 
             For j = 0 To 8
-                If grid.getCell(j, i).getFix() = False Then
+                If gGrid.getCell(j, i).getFix() = False Then
                     unAblCntForRow += 1
-                    fixedForRowCntForVal = grid.getCell(j, i).getValue()
+                    fixedForRowCntForVal = gGrid.getCell(j, i).getValue()
                     If unAblCntForRow = 1 Then
                         unAblCForRow = j
                     End If
                 End If
             Next
-            grid.fixR(i) = 9 - unAblCntForRow
+            gGrid.fixR(i) = 9 - unAblCntForRow
             If unAblCntForRow = 1 Then
                 Dim m As Integer
                 For m = 0 To 8
                     If m = unAblCForRow Then
                         Continue For
                     End If
-                    grid.getCell(unAblCForRow, i).setAble(grid.getCell(m, i).getValue(), False)
+                    gGrid.getCell(unAblCForRow, i).setAble(gGrid.getCell(m, i).getValue(), False)
                 Next
-                pos = Counter.fGetAblVal(ablVals, grid.getCell(unAblCForRow, i))
+                pos = Counter.fGetAblVal(ablVals, gGrid.getCell(unAblCForRow, i))
                 If pos = 1 Then
-                    grid.getCell(unAblCForRow, i).setValue(ablVals(0))
-                    grid.fixR(i) = 9
+                    gGrid.getCell(unAblCForRow, i).setValue(ablVals(0))
+                    gGrid.fixR(i) = 9
 
                     If isAssume = False Then
                         '解析=ログ表示
@@ -288,7 +285,6 @@ Public Class ValFixer
                 End If
             End If
         Next
-        grid = Nothing
     End Sub
 
     ''' <summary>
@@ -359,14 +355,12 @@ Public Class ValFixer
         posC = 0
         posR = 0
         Dim block As Block
-        '保存しておく
-        Dim gridModel As Grid = gGrid
         Dim i As Integer
         For i = 0 To 8
             ' A padCellNum of 1 or less checks every block. Otherwise only blocks with exactly
             ' that many empty cells are checked, so 3 keeps blocks whose fixB is 6. Within this
             ' class only sValFixFullHouse refreshes fixB.
-            If padCellNum > 1 AndAlso gridModel.fixB(i) <> 9 - padCellNum Then
+            If padCellNum > 1 AndAlso gGrid.fixB(i) <> 9 - padCellNum Then
                 Continue For
             End If
             block = New Block(i)
@@ -381,7 +375,7 @@ Public Class ValFixer
                         ' Fixed cells count too. A fixed cell has to report its own value as able.
                         ' Otherwise every digit already in the block would count zero and be
                         ' reported as a dead end.
-                        If gridModel.getCell(block.getCol(k), block.getRow(c)).getAble(j) = True Then
+                        If gGrid.getCell(block.getCol(k), block.getRow(c)).getAble(j) = True Then
                             unAblCnt += 1
                             unAblPos = j
                             If unAblCnt = 1 Then
@@ -393,8 +387,8 @@ Public Class ValFixer
                 Next
                 If unAblCnt = 1 Then
                     '座標(posC, posR)が不確定な場合
-                    If Not gridModel.getCell(posC, posR).getFix() Then
-                        gridModel.getCell(posC, posR).setValue(unAblPos)
+                    If Not gGrid.getCell(posC, posR).getFix() Then
+                        gGrid.getCell(posC, posR).setValue(unAblPos)
 
                         If isAssume = False Then
                             '解析=ログ表示
@@ -421,7 +415,6 @@ Public Class ValFixer
                 j += 1
             End While
         Next
-        gridModel = Nothing
         block = Nothing
     End Sub
 
@@ -441,13 +434,11 @@ Public Class ValFixer
             suffix = padCellNum
         End If
 
-        '保存しておく
-        Dim gridModel As Grid = gGrid
         '['列数指定]
         Dim i, k As Integer
         For i = 0 To 8
             ' Same empty-cell filter as the block check, using the column count fixC.
-            If padCellNum > 1 AndAlso gridModel.fixC(i) <> 9 - padCellNum Then
+            If padCellNum > 1 AndAlso gGrid.fixC(i) <> 9 - padCellNum Then
                 Continue For
             End If
             '[1 - 9](j)の数字を
@@ -460,7 +451,7 @@ Public Class ValFixer
                 Dim colNum As Integer = 0
                 For k = 0 To 8
                     '[i, k]に入れられるか
-                    If gridModel.getCell(i, k).getAble(j) Then
+                    If gGrid.getCell(i, k).getAble(j) Then
                         unAblCnt += 1
                         unAblPos = j
                         If unAblCnt = 1 Then
@@ -470,8 +461,8 @@ Public Class ValFixer
                 Next
                 If unAblCnt = 1 Then
                     '[i, colNum]が不確定な場合
-                    If gridModel.getCell(i, colNum).getFix() = False Then
-                        gridModel.getCell(i, colNum).setValue(unAblPos)
+                    If gGrid.getCell(i, colNum).getFix() = False Then
+                        gGrid.getCell(i, colNum).setValue(unAblPos)
 
                         If isAssume = False Then
                             '解析=ログ表示
@@ -499,7 +490,7 @@ Public Class ValFixer
         '[行数指定]
         Dim l As Integer
         For l = 0 To 8
-            If padCellNum > 1 AndAlso gridModel.fixR(l) <> 9 - padCellNum Then
+            If padCellNum > 1 AndAlso gGrid.fixR(l) <> 9 - padCellNum Then
                 Continue For
             End If
             '[1 - 9](m)の数字を
@@ -511,7 +502,7 @@ Public Class ValFixer
                 Dim rowNum As Integer = 0
                 For k = 0 To 8
                     '[k, l]に入れられるか
-                    If gridModel.getCell(k, l).getAble(m) Then
+                    If gGrid.getCell(k, l).getAble(m) Then
                         unAblCnt += 1
                         unAblPos = m
                         If unAblCnt = 1 Then
@@ -521,8 +512,8 @@ Public Class ValFixer
                 Next
                 If unAblCnt = 1 Then
                     '[rowNum, l]が不確定な場合
-                    If Not gridModel.getCell(rowNum, l).getFix() Then
-                        gridModel.getCell(rowNum, l).setValue(unAblPos)
+                    If Not gGrid.getCell(rowNum, l).getFix() Then
+                        gGrid.getCell(rowNum, l).setValue(unAblPos)
 
                         If isAssume = False Then
                             '解析=ログ表示
@@ -559,7 +550,7 @@ Public Class ValFixer
             If padCellNum > 1 Then
                 fixedCnt = 0
                 For kNo = 0 To 8
-                    If gridModel.getCell(kNo, kNo).getFix() Then
+                    If gGrid.getCell(kNo, kNo).getFix() Then
                         fixedCnt += 1
                     End If
                 Next
@@ -573,7 +564,7 @@ Public Class ValFixer
             ' The main diagonal runs (0,0), (1,1) to (8,8).
             For kNo = 0 To 8
                 '[k, k]に入れられるか
-                If gridModel.getCell(kNo, kNo).getAble(n) Then
+                If gGrid.getCell(kNo, kNo).getAble(n) Then
                     unAblCnt += 1
                     unAblPos = n
                     If unAblCnt = 1 Then
@@ -583,8 +574,8 @@ Public Class ValFixer
             Next
             If unAblCnt = 1 Then
                 '[num, num]が不確定な場合
-                If Not gridModel.getCell(num, num).getFix() Then
-                    gridModel.getCell(num, num).setValue(unAblPos)
+                If Not gGrid.getCell(num, num).getFix() Then
+                    gGrid.getCell(num, num).setValue(unAblPos)
 
                     ' Unlike blocks, columns and rows, a diagonal placement sets no highlight
                     ' target.
@@ -612,7 +603,7 @@ Public Class ValFixer
                 fixCntDU = 0
                 For kDUno = 0 To 8
                     ' The other diagonal is (k, 8 - k): (0,8), (1,7) to (8,0).
-                    If gridModel.getCell(kDUno, 8 - kDUno).getFix() Then
+                    If gGrid.getCell(kDUno, 8 - kDUno).getFix() Then
                         fixCntDU += 1
                     End If
                 Next
@@ -625,7 +616,7 @@ Public Class ValFixer
             Dim num As Integer = 0
             For kDUno = 0 To 8
                 '[k, 8 - k]に入れられるか
-                If gridModel.getCell(kDUno, 8 - kDUno).getAble(o) Then
+                If gGrid.getCell(kDUno, 8 - kDUno).getAble(o) Then
                     unAblCnt += 1
                     unAblPos = o
                     If unAblCnt = 1 Then
@@ -635,8 +626,8 @@ Public Class ValFixer
             Next
             If unAblCnt = 1 Then
                 '[num, 8 - num]が不確定な場合
-                If Not gridModel.getCell(num, 8 - num).getFix() Then
-                    gridModel.getCell(num, 8 - num).setValue(unAblPos)
+                If Not gGrid.getCell(num, 8 - num).getFix() Then
+                    gGrid.getCell(num, 8 - num).setValue(unAblPos)
 
                     If isAssume = False Then
                         '解析=ログ表示
@@ -652,6 +643,5 @@ Public Class ValFixer
                 Exit Sub
             End If
         Next
-        gridModel = Nothing
     End Sub
 End Class

@@ -40,9 +40,6 @@ Public Class frmAble
 
         Dim ca1 As Font = fontNormal '通常表示用
         Dim cColor As Color
-        cColor = New Color
-
-        Dim cBlock(8, 8) As Block
 
         Me.gAbleDispData = pAbleDispData
 

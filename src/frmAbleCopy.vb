@@ -67,11 +67,6 @@ Public Class frmAbleCopy
         ' the first cell that is an empty Color and Arial 14.
         Dim viewColor As New System.Drawing.Color
 
-        '-----------------------------
-        '表示用作業FVの定義及びクリア
-        '-----------------------------
-        Dim workPDBlk(8, 8) As Block
-
         '◆表示用作業FLG-ON（Form画面）の場合
         If frmMain.frmAbleDispFlg Then
 

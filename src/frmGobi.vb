@@ -9,8 +9,7 @@ Public Class frmGobi
             If Integer.TryParse(txtEndOverNum.Text, num) Then
                 frmMain.gEndOverNum = num
             End If
-            ' Stored as the text "True" or "False", which the Load handler reads back with CBool.
-            frmMain.gOnlyChon = CStr(chkOnlyChon.Checked)
+            frmMain.gOnlyChon = chkOnlyChon.Checked
             Me.Close()
         Catch ex As Exception
             DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
@@ -22,7 +21,7 @@ Public Class frmGobi
         Try
             txtGobi.Text = frmMain.gGobi
             txtEndOverNum.Text = CStr(frmMain.gEndOverNum)
-            chkOnlyChon.Checked = CBool(frmMain.gOnlyChon)
+            chkOnlyChon.Checked = frmMain.gOnlyChon
         Catch ex As Exception
             DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
             DataIO.sErrManager()

@@ -364,10 +364,7 @@ Partial Public Class frmMain
         If Counter.fCountFix(mainGrid) = 81 Then
             DataIO.sOutput(mainGrid)
             If mnuEdit.Checked = True Then              '2008/7/31 追加
-
-                Dim bfrAbleDispData As AbleDispData = New AbleDispData(mainGrid, subGrid)
-
-                frmAble.sAbleDisp(bfrAbleDispData)
+                frmAble.sAbleDisp(New AbleDispData(mainGrid, subGrid))
                 frmAble.TopMost = (常に手前ToolStripMenuItem.Checked)
             End If
 
@@ -406,10 +403,7 @@ Partial Public Class frmMain
                 Else
                     DataIO.sOutput(mainGrid)
                     If mnuEdit.Checked = True Then              '2008/7/31 追加
-
-                        Dim bfrAbleDispData As AbleDispData = New AbleDispData(mainGrid, subGrid)
-
-                        frmAble.sAbleDisp(bfrAbleDispData)
+                        frmAble.sAbleDisp(New AbleDispData(mainGrid, subGrid))
                         frmAble.TopMost = (常に手前ToolStripMenuItem.Checked)
                     End If
 
@@ -422,10 +416,7 @@ Partial Public Class frmMain
             Else
                 DataIO.sOutput(mainGrid)
                 If mnuEdit.Checked = True Then              '2008/7/31 追加
-
-                    Dim bfrAbleDispData As AbleDispData = New AbleDispData(mainGrid, subGrid)
-
-                    frmAble.sAbleDisp(bfrAbleDispData)
+                    frmAble.sAbleDisp(New AbleDispData(mainGrid, subGrid))
                     frmAble.TopMost = (常に手前ToolStripMenuItem.Checked)
                 End If
 
@@ -499,9 +490,7 @@ Partial Public Class frmMain
                 DataIO.sOutput(uniqueAns(0))
 
                 If mnuEdit.Checked = True Then              '2008/7/31 追加
-
-                    Dim bfrAbleDispData As AbleDispData = New AbleDispData(uniqueAns(0), uniqueAns(0))
-                    frmAble.sAbleDisp(bfrAbleDispData)
+                    frmAble.sAbleDisp(New AbleDispData(uniqueAns(0), uniqueAns(0)))
                     frmAble.TopMost = (常に手前ToolStripMenuItem.Checked)
                 End If
 
@@ -550,10 +539,7 @@ Partial Public Class frmMain
                 ' もし重複解が発見されている状況では、上記に対応した処理で分岐する。
                 DataIO.sOutput(bfrAssumeGrid)
                 If mnuEdit.Checked = True Then              '2008/7/31 追加
-
-                    Dim bfrAbleDispData As AbleDispData = New AbleDispData(bfrAssumeGrid, bfrAssumeGrid)
-
-                    frmAble.sAbleDisp(bfrAbleDispData)
+                    frmAble.sAbleDisp(New AbleDispData(bfrAssumeGrid, bfrAssumeGrid))
                     frmAble.TopMost = (常に手前ToolStripMenuItem.Checked)
                 End If
                 If chkManyOutput.Checked = True Then

@@ -23,7 +23,7 @@ Partial Public Class frmMain
     '◆生成時に割り当てた番号を表示させるかどうか
     Public frmAbleCopyDispCnt As Integer = 0
 
-    Public gOnlyChon As String = CStr(False) '_ ここにあることに意味って有るのかな… 
+    Public gOnlyChon As Boolean = False '_ ここにあることに意味って有るのかな… 
 
     Public gGobi As String = String.Empty '_ メッセージボックス５文字改行用
 
