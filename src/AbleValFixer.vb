@@ -20,7 +20,7 @@ Public Class AbleValFixer
 
         Do
             ' Snapshot from before the pass, used to detect that nothing changed.
-            Dim gGridSav As Grid = New Grid(gGrid)
+            Dim gridSav As Grid = New Grid(gGrid)
             With New AbleFixer(gGrid, gPia)
                 .sAbleFixSimpleScope()
                 .sAbleFixLockedCandidatesBtoL(2, True)
@@ -47,7 +47,7 @@ Public Class AbleValFixer
                 gGrid = .GetGrid()
             End With
 
-            With New SameChecker(gGrid, gGridSav)
+            With New SameChecker(gGrid, gridSav)
                 If .fValSameChk() = True Then
                     If .fAblSameChk() = True Then
                         Exit Do

@@ -35,8 +35,8 @@ Public Class AssumeMes
 
     Public Sub setOneAssume()
 
-        Dim gDevGrid As Grid()
-        Dim wGrid As AbleValFixer
+        Dim devGrid As Grid()
+        Dim fixer As AbleValFixer
 
         For i = 0 To gBaseGrid.Count - 1
             For y = 0 To 9 - 1
@@ -51,21 +51,21 @@ Public Class AssumeMes
 
                             ' Indexed by cntG, so a branch that fails is overwritten by the next
                             ' try.
-                            ReDim Preserve gDevGrid(cntG)
-                            gDevGrid(cntG) = New Grid(gBaseGrid(i))
-                            gDevGrid(cntG).getCell(y, x).setValue(val)
+                            ReDim Preserve devGrid(cntG)
+                            devGrid(cntG) = New Grid(gBaseGrid(i))
+                            devGrid(cntG).getCell(y, x).setValue(val)
 
-                            wGrid = New AbleValFixer(gDevGrid(cntG), gPia)
+                            fixer = New AbleValFixer(devGrid(cntG), gPia)
 
-                            If wGrid.sFixAll() = True Then
+                            If fixer.sFixAll() = True Then
                                 ' gGrid stays Nothing when no branch survives, so check getCnt
                                 ' before calling getGrid.
                                 ReDim Preserve gGrid(cntG)
-                                gGrid(cntG) = New Grid(wGrid.getGrid)
+                                gGrid(cntG) = New Grid(fixer.getGrid)
                                 cntG += 1
                             End If
 
-                            wGrid = Nothing
+                            fixer = Nothing
 
                         End If
                     Next

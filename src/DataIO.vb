@@ -158,7 +158,7 @@ Module DataIO
         If pfileDialog.ShowDialog() = DialogResult.OK Then
 
             Using pSw As StreamWriter = New StreamWriter(pfileDialog.FileName)
-                Dim pMame As Integer    '豆
+                Dim pNum As Integer
                 pSw.NewLine = vbCrLf    'fOpenTextが取り除くCR LFで行を終える
 
                 pSw.Write("") '書き込み
@@ -168,8 +168,8 @@ Module DataIO
                         pCell = pGrid.getCell(j, i)
                         ' Only cells with drop set keep their digit; the rest are saved as 0.
                         If pCell.getDrop Then  '! で囲わない方のセル値出力
-                            pMame = TypeChanger.fVntToInt(pCell.getCellStyle.getTextBox.Text)
-                            pWriteShori &= pMame
+                            pNum = TypeChanger.fVntToInt(pCell.getCellStyle.getTextBox.Text)
+                            pWriteShori &= pNum
                         Else
                             pWriteShori &= "0"
                         End If
@@ -472,7 +472,7 @@ Module DataIO
         If pfileDialog.ShowDialog() = DialogResult.OK Then
 
             Using pSw As StreamWriter = New StreamWriter(pfileDialog.FileName)
-                Dim pMame As Integer    '豆
+                Dim pNum As Integer
 
                 pSw.WriteLine("")
                 'ふつーのTSV貼り付け
@@ -495,8 +495,8 @@ Module DataIO
                     For j As Integer = 0 To 8
                         pCell = pGrid.getCell(j, i)
                         If pCell.getDrop Then
-                            pMame = TypeChanger.fVntToInt(pCell.getCellStyle.getTextBox.Text)
-                            pWriteShori &= pMame & vbTab
+                            pNum = TypeChanger.fVntToInt(pCell.getCellStyle.getTextBox.Text)
+                            pWriteShori &= pNum & vbTab
                         Else
                             pWriteShori &= " " & vbTab
                         End If

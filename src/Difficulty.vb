@@ -83,12 +83,12 @@ Public Class Difficulty
         Dim pNumLetMe3 As Integer = solvCnt(SOLV_ORDER.NUM_LETME3)
         Dim pNumLetMe2 As Integer = solvCnt(SOLV_ORDER.NUM_LETME2)
 
-        Dim pNumUNSUM9 As Integer = 0
+        Dim pNumLetMe9 As Integer = 0
 
         ' LetMe2 and LetMe3 are summed apart from the rest because each sets its own rank floor
         ' below.
         Dim PointNumlet As Integer = pNumLetMe2 * 10 + pNumLetMe3 * 30 'Letme2,3ポイント
-        Dim sumPointNumLet As Integer = pNumLetMe4 * 45 + pNumLetMe5 * 50 + pNumLetMe6 * 55 + pNumLetMe7 * 60 + pNumLetMe8 * 65 + pNumUNSUM9 * 70 'Letmeポイント
+        Dim sumPointNumLet As Integer = pNumLetMe4 * 45 + pNumLetMe5 * 50 + pNumLetMe6 * 55 + pNumLetMe7 * 60 + pNumLetMe8 * 65 + pNumLetMe9 * 70 'Letmeポイント
 
 
         Dim pNumMasumi As Integer = solvCnt(SOLV_ORDER.NUM_MASUMI)
@@ -150,7 +150,7 @@ Public Class Difficulty
             msg = msg & My.Resources.MSG_DIFF_LETME & "6　" & "x " & pNumLetMe6 & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_LETME & "7　" & "x " & pNumLetMe7 & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_LETME & "8　" & "x " & pNumLetMe8 & vbCrLf
-            msg = msg & My.Resources.MSG_DIFF_LETME & "9　" & "x " & pNumUNSUM9 & vbCrLf
+            msg = msg & My.Resources.MSG_DIFF_LETME & "9　" & "x " & pNumLetMe9 & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_MASUMI & "　" & "x " & pNumMasumi & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_IZURE & "2B　" & "x " & pNumIZURE2B & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_IZURE & "2L　" & "x " & pNumIZURE2L & vbCrLf
@@ -168,7 +168,7 @@ Public Class Difficulty
             msg = msg & My.Resources.MSG_DIFF_KATEI & "　" & "x " & pNumKATEI & vbCrLf
         Else
             msg = msg & My.Resources.MSG_DIFF_BLOCKEN & "　" & "x " & pNumBlocken2 + pNumBlocken3 + pNumBlocken4 + pNumBlocken5 + pNumBlocken6 + pNumBlocken7 + pNumBlocken8 + pNumBlocken9 & vbCrLf
-            msg = msg & My.Resources.MSG_DIFF_LETME & "　" & "x " & pNumLetMe2 + pNumLetMe3 + pNumLetMe4 + pNumLetMe5 + pNumLetMe6 + pNumLetMe7 + pNumLetMe8 + pNumUNSUM9 & vbCrLf
+            msg = msg & My.Resources.MSG_DIFF_LETME & "　" & "x " & pNumLetMe2 + pNumLetMe3 + pNumLetMe4 + pNumLetMe5 + pNumLetMe6 + pNumLetMe7 + pNumLetMe8 + pNumLetMe9 & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_MASUMI & "　" & "x " & pNumMasumi & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_IZURE & "　" & "x " & pNumIZURE2B + pNumIZURE2L + pNumIZURE3B + pNumIZURE3L & vbCrLf
             msg = msg & My.Resources.MSG_DIFF_YOYAKU & "　" & "x " & pNumYOYAKU2N + pNumYOYAKU2H + pNumYOYAKU3N + pNumYOYAKU3H + pNumYOYAKU4N + pNumYOYAKU4H & vbCrLf

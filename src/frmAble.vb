@@ -38,7 +38,7 @@ Public Class frmAble
 
     Public Sub sAbleDisp(ByVal pAbleDispData As AbleDispData)
 
-        Dim ca1 As Font = fontNormal '通常表示用
+        Dim lblFont As Font = fontNormal '通常表示用
         Dim cColor As Color
 
         Me.gAbleDispData = pAbleDispData
@@ -92,32 +92,32 @@ Public Class frmAble
                 If pAbleDispData.getMode(j, i) = 1 Then '単候補
 
                     cColor = Color.FromArgb(150, 255, 255)
-                    ca1 = fontLarge
+                    lblFont = fontLarge
 
                 ElseIf pAbleDispData.getMode(j, i) = 2 Then '最終確定候補
 
                     cColor = Color.White
-                    ca1 = fontLarge
+                    lblFont = fontLarge
 
                 ElseIf pAbleDispData.getMode(j, i) = 3 Then '不可能候補
 
                     cColor = Color.Pink
-                    ca1 = fontSmall
+                    lblFont = fontSmall
 
                 ElseIf pAbleDispData.getMode(j, i) = 12 Then '単候補＋確定
 
                     cColor = Color.Red
-                    ca1 = fontLarge
+                    lblFont = fontLarge
 
                 ElseIf pAbleDispData.getMode(j, i) = 13 Then '確定＋不可能候補群
 
                     cColor = Color.Red
-                    ca1 = fontSmall
+                    lblFont = fontSmall
 
                 End If
 
                 Me.lblAble(j, i).ForeColor = cColor
-                Me.lblAble(j, i).Font = ca1
+                Me.lblAble(j, i).Font = lblFont
 
                 'テキストを反映
                 Me.lblAble(j, i).Text = pAbleDispData.getDispStr(j, i)

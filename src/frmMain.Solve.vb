@@ -3,10 +3,10 @@ Partial Public Class frmMain
 
     Private Sub btnCal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNextStep.Click, btnAuto.Click, btnSemiAuto.Click
         Try
-            Dim bfrButton As Button = sender
+            Dim clickedButton As Button = sender
             ' Auto or semi-auto is chosen by button name; any other handled button is step mode.
-            isAuto = (bfrButton.Name = btnAuto.Name)
-            isSemiAuto = (bfrButton.Name = btnSemiAuto.Name)
+            isAuto = (clickedButton.Name = btnAuto.Name)
+            isSemiAuto = (clickedButton.Name = btnSemiAuto.Name)
             If (isAuto = True) OrElse (isSemiAuto = True) Then
                 ' Auto and semi-auto always work from the end of the history, never replay it.
                 bfrStepIdx = 0             '2008/7/17 START-END追加
@@ -88,9 +88,9 @@ Partial Public Class frmMain
                 gPia = New Pia(chkBlock.Checked, chkDiagonal.Checked, chkKnight.Checked)
 
                 '重複解答チェック
-                Dim bfrQuestionErrorChecker As New QuestionErrorChecker(mainGrid, gPia)
+                Dim checker As New QuestionErrorChecker(mainGrid, gPia)
                 ' A puzzle that fails fOverlapChk stops here, before the timer is started.
-                If bfrQuestionErrorChecker.fOverlapChk() = False Then
+                If checker.fOverlapChk() = False Then
                     MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_INIT_NG), MsgBoxStyle.Critical)
                     'キャンセル処理
                     btnCancel_Click(Nothing, Nothing)
@@ -105,8 +105,8 @@ Partial Public Class frmMain
                 timeA.Enabled = True
             End If
 
-        Catch bfrException As Exception
-            DataIO.sOutPutLogLine(bfrException.Message, bfrException.StackTrace)
+        Catch ex As Exception
+            DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
             DataIO.sOutPutLogGrid(mainGrid)
             DataIO.sErrManager()
         End Try
@@ -129,64 +129,64 @@ Partial Public Class frmMain
             ' The range NUM_FULLHOUSE to NUM_MASUMI goes to the value-fixing branch; every other
             ' order value runs a candidate-elimination step.
             If nextSolution < SOLV_ORDER.NUM_FULLHOUSE OrElse nextSolution > SOLV_ORDER.NUM_MASUMI Then
-                Dim bfrAbleFixer As New AbleFixer(mainGrid, gPia)
+                Dim fixer As New AbleFixer(mainGrid, gPia)
 
-                bfrAbleFixer.setBfrStepIdx(bfrStepGrids.Count)
+                fixer.setBfrStepIdx(bfrStepGrids.Count)
 
                 Select Case nextSolution
                     Case SOLV_ORDER.ABLE_SCOPE
-                        bfrAbleFixer.sAbleFixSimpleScope()
+                        fixer.sAbleFixSimpleScope()
                     Case SOLV_ORDER.ABLE_CANDIDATES_2B
                         If chkB.Checked = True Then
-                            bfrAbleFixer.sAbleFixLockedCandidatesBtoL(2, False)
+                            fixer.sAbleFixLockedCandidatesBtoL(2, False)
                         End If
                     Case SOLV_ORDER.ABLE_CANDIDATES_2L
                         If chkB.Checked = True Then
-                            bfrAbleFixer.sAbleFixLockedCandidatesLtoB(2, False)
+                            fixer.sAbleFixLockedCandidatesLtoB(2, False)
                         End If
                     Case SOLV_ORDER.ABLE_CANDIDATES_3B
                         If chkB.Checked = True Then
-                            bfrAbleFixer.sAbleFixLockedCandidatesBtoL(3, False)
+                            fixer.sAbleFixLockedCandidatesBtoL(3, False)
                         End If
                     Case SOLV_ORDER.ABLE_CANDIDATES_3L
                         If chkB.Checked = True Then
-                            bfrAbleFixer.sAbleFixLockedCandidatesLtoB(3, False)
+                            fixer.sAbleFixLockedCandidatesLtoB(3, False)
                         End If
                     Case SOLV_ORDER.ABLE_SUBSET_2N
                         If chkC.Checked = True Then
-                            bfrAbleFixer.sAbleFixSubsetNaked(2)
+                            fixer.sAbleFixSubsetNaked(2)
                         End If
                     Case SOLV_ORDER.ABLE_SUBSET_2H
                         If chkC.Checked = True Then
-                            bfrAbleFixer.sAbleFixSubsetHidden(2)
+                            fixer.sAbleFixSubsetHidden(2)
                         End If
                     Case SOLV_ORDER.ABLE_SUBSET_3N
                         If chkC.Checked = True Then
-                            bfrAbleFixer.sAbleFixSubsetNaked(3)
+                            fixer.sAbleFixSubsetNaked(3)
                         End If
                     Case SOLV_ORDER.ABLE_SUBSET_3H
                         If chkC.Checked = True Then
-                            bfrAbleFixer.sAbleFixSubsetHidden(3)
+                            fixer.sAbleFixSubsetHidden(3)
                         End If
                     Case SOLV_ORDER.ABLE_SUBSET_4N
                         If chkC.Checked = True Then
-                            bfrAbleFixer.sAbleFixSubsetNaked(4)
+                            fixer.sAbleFixSubsetNaked(4)
                         End If
                     Case SOLV_ORDER.ABLE_SUBSET_4H
                         If chkC.Checked = True Then
-                            bfrAbleFixer.sAbleFixSubsetHidden(4)
+                            fixer.sAbleFixSubsetHidden(4)
                         End If
                     Case SOLV_ORDER.ABLE_FISH_2
                         If chkD.Checked = True Then
-                            bfrAbleFixer.sAbleFish(2)
+                            fixer.sAbleFish(2)
                         End If
                     Case SOLV_ORDER.ABLE_FISH_3
                         If chkD.Checked = True Then
-                            bfrAbleFixer.sAbleFish(3)
+                            fixer.sAbleFish(3)
                         End If
                     Case SOLV_ORDER.ABLE_FISH_4
                         If chkD.Checked = True Then
-                            bfrAbleFixer.sAbleFish(4)
+                            fixer.sAbleFish(4)
                         End If
                     ' ABLE_END closes the logical phase; FinalChk decides between finished,
                     ' assumption search or stopping.
@@ -196,13 +196,13 @@ Partial Public Class frmMain
                         Exit Sub
                 End Select
 
-                mainGrid = bfrAbleFixer.GetGrid
+                mainGrid = fixer.GetGrid
 
                 '解答不能のチェック
-                Dim bfrQuestionErrorChecker As New QuestionErrorChecker(mainGrid, gPia)
+                Dim checker As New QuestionErrorChecker(mainGrid, gPia)
                 ' Candidate elimination can expose a contradiction, so the grid is rechecked
                 ' before it is recorded.
-                If bfrQuestionErrorChecker.fNoAbleChk() = False Then
+                If checker.fNoAbleChk() = False Then
                     DataIO.sOutput(mainGrid)
                     MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_NO_ANS), MsgBoxStyle.Critical)
                     'キャンセル処理
@@ -210,11 +210,11 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
 
-                Dim bfrFix As Integer = -1
-                If bfrQuestionErrorChecker.fNoNumInPiaChk(bfrFix) = False Then
+                Dim missingNum As Integer = -1
+                If checker.fNoNumInPiaChk(missingNum) = False Then
                     DataIO.sOutput(mainGrid)
-                    ' The index filled in by fNoNumInPiaChk is appended to the message.
-                    MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_NO_ANS) & "[" & bfrFix.ToString & "]", MsgBoxStyle.Critical)
+                    ' The digit that fNoNumInPiaChk found no place for is appended to the message.
+                    MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_NO_ANS) & "[" & missingNum.ToString & "]", MsgBoxStyle.Critical)
                     'キャンセル処理
                     btnCancel_Click(Nothing, Nothing)
                     Exit Sub
@@ -229,52 +229,52 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
 
-                Dim bfrValFixer As New ValFixer(mainGrid, gPia)
+                Dim fixer As New ValFixer(mainGrid, gPia)
 
-                bfrValFixer.SetBfrStepIdx(bfrStepGrids.Count)
+                fixer.SetBfrStepIdx(bfrStepGrids.Count)
 
                 Select Case nextSolution
                     Case SOLV_ORDER.NUM_FULLHOUSE
-                        bfrValFixer.sValFixFullHouse(False)
+                        fixer.sValFixFullHouse(False)
                     Case SOLV_ORDER.NUM_BLOCKEN2
-                        bfrValFixer.sValFixBlocken(False, 2)
+                        fixer.sValFixBlocken(False, 2)
                     Case SOLV_ORDER.NUM_BLOCKEN3
-                        bfrValFixer.sValFixBlocken(False, 3)
+                        fixer.sValFixBlocken(False, 3)
                     Case SOLV_ORDER.NUM_BLOCKEN4
-                        bfrValFixer.sValFixBlocken(False, 4)
+                        fixer.sValFixBlocken(False, 4)
                     Case SOLV_ORDER.NUM_BLOCKEN5
-                        bfrValFixer.sValFixBlocken(False, 5)
+                        fixer.sValFixBlocken(False, 5)
                     Case SOLV_ORDER.NUM_BLOCKEN6
-                        bfrValFixer.sValFixBlocken(False, 6)
+                        fixer.sValFixBlocken(False, 6)
                     Case SOLV_ORDER.NUM_BLOCKEN7
-                        bfrValFixer.sValFixBlocken(False, 7)
+                        fixer.sValFixBlocken(False, 7)
                     Case SOLV_ORDER.NUM_BLOCKEN8
-                        bfrValFixer.sValFixBlocken(False, 8)
+                        fixer.sValFixBlocken(False, 8)
                     Case SOLV_ORDER.NUM_BLOCKEN9
-                        bfrValFixer.sValFixBlocken(False, 9)
+                        fixer.sValFixBlocken(False, 9)
                     Case SOLV_ORDER.NUM_LETME2
-                        bfrValFixer.sValFixLetMe(False, 2)
+                        fixer.sValFixLetMe(False, 2)
                     Case SOLV_ORDER.NUM_LETME3
-                        bfrValFixer.sValFixLetMe(False, 3)
+                        fixer.sValFixLetMe(False, 3)
                     Case SOLV_ORDER.NUM_LETME4
-                        bfrValFixer.sValFixLetMe(False, 4)
+                        fixer.sValFixLetMe(False, 4)
                     Case SOLV_ORDER.NUM_LETME5
-                        bfrValFixer.sValFixLetMe(False, 5)
+                        fixer.sValFixLetMe(False, 5)
                     Case SOLV_ORDER.NUM_LETME6
-                        bfrValFixer.sValFixLetMe(False, 6)
+                        fixer.sValFixLetMe(False, 6)
                     Case SOLV_ORDER.NUM_LETME7
-                        bfrValFixer.sValFixLetMe(False, 7)
+                        fixer.sValFixLetMe(False, 7)
                     Case SOLV_ORDER.NUM_LETME8
-                        bfrValFixer.sValFixLetMe(False, 8)
+                        fixer.sValFixLetMe(False, 8)
                     Case SOLV_ORDER.NUM_MASUMI
-                        bfrValFixer.sValFixMasumi(False)
+                        fixer.sValFixMasumi(False)
                 End Select
 
-                mainGrid = bfrValFixer.GetGrid
+                mainGrid = fixer.GetGrid
 
                 '重複解答チェック
-                Dim bfrQuestionErrorChecker As New QuestionErrorChecker(mainGrid, gPia)
-                If bfrQuestionErrorChecker.fOverlapChk() = False Then
+                Dim checker As New QuestionErrorChecker(mainGrid, gPia)
+                If checker.fOverlapChk() = False Then
                     DataIO.sOutput(mainGrid)
                     MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_NO_ANS), MsgBoxStyle.Critical)
                     'キャンセル処理
@@ -324,11 +324,11 @@ Partial Public Class frmMain
                 End If
             End If
 
-        Catch bfrException As Exception
+        Catch ex As Exception
             ' Stop the timer and re-enable the controls so an exception does not leave the form
             ' locked.
             timeA.Enabled = False
-            DataIO.sOutPutLogLine(bfrException.Message, bfrException.StackTrace)
+            DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
             DataIO.sOutPutLogGrid(mainGrid)
             DataIO.sErrManager()
 
@@ -337,22 +337,22 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub FinalChk()
-        Dim bfrQuestionErrorChecker As New QuestionErrorChecker(mainGrid, gPia)
-        If bfrQuestionErrorChecker.fOverlapChk() = False Then
+        Dim checker As New QuestionErrorChecker(mainGrid, gPia)
+        If checker.fOverlapChk() = False Then
             MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_NO_ANS), MsgBoxStyle.Critical)
             sEnableOn()
             isCal = False
             Exit Sub
         End If
 
-        Dim bfrAblChk As Long = TypeChanger.fVntToInt(cboAblChk.Text)
+        Dim ablNum As Long = TypeChanger.fVntToInt(cboAblChk.Text)
 
         ' Only digits 1 to 9 in cboAblChk highlight the cells where that digit is still a
         ' candidate; any other text leaves the colours unchanged.
-        If 1 <= bfrAblChk AndAlso bfrAblChk <= 9 Then
+        If 1 <= ablNum AndAlso ablNum <= 9 Then
             For idxC As Integer = 0 To 8
                 For idxR As Integer = 0 To 8
-                    If mainGrid.getCell(idxC, idxR).getAble(bfrAblChk) = True Then
+                    If mainGrid.getCell(idxC, idxR).getAble(ablNum) = True Then
                         mainGrid.getCell(idxC, idxR).getCellStyle.setBackColor("黄")
                     Else
                         mainGrid.getCell(idxC, idxR).getCellStyle.setBackColor("")
@@ -375,16 +375,16 @@ Partial Public Class frmMain
             MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_FINISH) & vbCr & vbCr & diff.getMsgDifficulty, MsgBoxStyle.Information)
         Else
             If chkZ.Checked = True Then '2008/7/17 START-END追加条件
-                Dim bfrResult As MsgBoxResult
+                Dim result As MsgBoxResult
 
                 If chkMesAss.Checked = True Then
-                    bfrResult = MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_BFR_ASS), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)
+                    result = MsgBox(TypeChanger.GetMsgStr(My.Resources.MSG_BFR_ASS), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question)
                 Else
                     ' Skipping the confirmation behaves like pressing OK.
-                    bfrResult = MsgBoxResult.Ok
+                    result = MsgBoxResult.Ok
                 End If
 
-                If bfrResult = MsgBoxResult.Ok Then
+                If result = MsgBoxResult.Ok Then
                     '│〇重複解答回避試行を開始する
                     '│〇重複解答回避試行回数を<0>に設定する
                     uniqueAnsNum = 0
@@ -394,12 +394,12 @@ Partial Public Class frmMain
                     TypeChanger.DispSolvLog(bfrStepGrids.Count, My.Resources.AVLEFIX_ASSUME)
                     ' The search starts from a one-grid level; bfrAssumeGrid keeps that base grid
                     ' for the final display.
-                    Dim bfrGrids(0) As Grid
-                    bfrGrids(0) = mainGrid
+                    Dim baseGrids(0) As Grid
+                    baseGrids(0) = mainGrid
 
                     bfrAssumeGrid = mainGrid
 
-                    AssumeSolv(bfrGrids)
+                    AssumeSolv(baseGrids)
                 Else
                     DataIO.sOutput(mainGrid)
                     If mnuEdit.Checked = True Then              '2008/7/31 追加
@@ -442,8 +442,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub AssumeSolv(ByVal pGrid() As Grid)         '2008/7/7 ByValPGridからByRef pGridへ変更→再び変更
-        Dim bfrAssumeMes As AssumeMes = New AssumeMes(pGrid, gPia)
-        Dim bfrQuestionErrorChecker As QuestionErrorChecker
+        Dim assumption As AssumeMes = New AssumeMes(pGrid, gPia)
+        Dim checker As QuestionErrorChecker
 
         ' Only the count is reset here. ReDim Preserve below builds a new severalAns array for
         ' this level, while pGrid still refers to the previous level's array, so the branches
@@ -452,27 +452,27 @@ Partial Public Class frmMain
         severalAnsNum = 0
 
         '仮定解答回数分仮解答する
-        For idxGrid As Integer = 0 To bfrAssumeMes.getCnt - 1
-            bfrQuestionErrorChecker = New QuestionErrorChecker(bfrAssumeMes.getGrid(idxGrid), gPia)
+        For idxGrid As Integer = 0 To assumption.getCnt - 1
+            checker = New QuestionErrorChecker(assumption.getGrid(idxGrid), gPia)
 
             '仮説は重複解答チェックを行い、解答の仮説は消去する
-            If bfrQuestionErrorChecker.fOverlapChk() = True Then
+            If checker.fOverlapChk() = True Then
                 ' A branch with no duplicate and all 81 cells fixed is a complete answer; a
                 ' consistent partial grid goes on to the next level.
-                If Counter.fCountFix(bfrAssumeMes.getGrid(idxGrid)) = 81 Then
+                If Counter.fCountFix(assumption.getGrid(idxGrid)) = 81 Then
                     '重複解答でない場合解答履歴に加える
                     ReDim Preserve uniqueAns(uniqueAnsNum)
-                    uniqueAns(uniqueAnsNum) = New Grid(bfrAssumeMes.getGrid(idxGrid))
+                    uniqueAns(uniqueAnsNum) = New Grid(assumption.getGrid(idxGrid))
                     uniqueAnsNum += 1
                 Else
                     '重複解答でない場合解答履歴に加える
                     ReDim Preserve severalAns(severalAnsNum)
-                    severalAns(severalAnsNum) = New Grid(bfrAssumeMes.getGrid(idxGrid))
+                    severalAns(severalAnsNum) = New Grid(assumption.getGrid(idxGrid))
                     severalAnsNum += 1
                 End If
             Else
                 '重複解答である場合仮説は削除する
-                bfrAssumeMes.getGrid(idxGrid).sClear()
+                assumption.getGrid(idxGrid).sClear()
 
             End If
         Next
@@ -673,8 +673,8 @@ Partial Public Class frmMain
 
                 DataIO.sInput(mainGrid)
             End If
-        Catch bfrException As Exception
-            DataIO.sOutPutLogLine(bfrException.Message, bfrException.StackTrace)
+        Catch ex As Exception
+            DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
             DataIO.sOutPutLogGrid(mainGrid)
             DataIO.sErrManager()
         End Try
@@ -683,8 +683,8 @@ Partial Public Class frmMain
     Private Sub 保存ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 保存ToolStripMenuItem.Click
         Try
             DataIO.sSaveText(mainGrid)
-        Catch bfrException As Exception
-            DataIO.sOutPutLogLine(bfrException.Message, bfrException.StackTrace)
+        Catch ex As Exception
+            DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
             DataIO.sOutPutLogGrid(mainGrid)
             DataIO.sErrManager()
         End Try
@@ -698,8 +698,8 @@ Partial Public Class frmMain
         Try
             常に手前ToolStripMenuItem.Checked = Not 常に手前ToolStripMenuItem.Checked
             TopMost = Not (TopMost)
-        Catch bfrException As Exception
-            DataIO.sOutPutLogLine(bfrException.Message, bfrException.StackTrace)
+        Catch ex As Exception
+            DataIO.sOutPutLogLine(ex.Message, ex.StackTrace)
             DataIO.sOutPutLogGrid(mainGrid)
             DataIO.sErrManager()
         End Try
