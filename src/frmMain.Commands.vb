@@ -6,10 +6,6 @@ Imports System.Threading
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The members take their numeric values from their order. Inserting or reordering members
-    ''' shifts the value of every member after the change.
-    ''' </summary>
     Public Enum SOLV_ORDER
         ABLE_SCOPE      '解答可能値スコープ
         NUM_FULLHOUSE

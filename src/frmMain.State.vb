@@ -27,10 +27,6 @@ Partial Public Class frmMain
 
     Public gGobi As String = String.Empty '_ メッセージボックス５文字改行用
 
-    ''' <summary>
-    ''' Parsed as the form is created, before InitializeComponent runs; a resource value that is not
-    ''' an integer throws FormatException and the form cannot be built.
-    ''' </summary>
     Public gEndOverNum As Integer = Integer.Parse(My.Resources.END_OVER_NUM)
 
     Public Sub New()
@@ -45,8 +41,6 @@ Partial Public Class frmMain
                 components.Dispose()
             End If
         Finally
-            ' Kept in Finally so the base form is still disposed even when disposing the
-            ' components throws.
             MyBase.Dispose(disposing)
         End Try
     End Sub

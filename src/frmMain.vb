@@ -5,17 +5,9 @@ Partial Public Class frmMain
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Each WithEvents field can be named in a Handles clause; renaming one without updating those
-    ''' clauses stops the handler from compiling.
-    ''' </summary>
     Friend WithEvents MainPanel As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents btnAllClear As System.Windows.Forms.Button
     Friend WithEvents btnClear As System.Windows.Forms.Button
-    ''' <summary>
-    ''' A Windows Forms Timer raises Tick on the UI thread, so its handler may touch these controls
-    ''' directly but holds up the form while it runs.
-    ''' </summary>
     Friend WithEvents timeA As System.Windows.Forms.Timer
     Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents Button1 As System.Windows.Forms.Button
@@ -116,25 +108,14 @@ Partial Public Class frmMain
     Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
 
-    ''' <summary>
-    ''' Fields declared with Dim in a class are Private and get no initializer here, so these Grid
-    ''' references start as Nothing and each must be assigned before any member is used on it.
-    ''' </summary>
     Dim mainGrid As Grid
     Dim subGrid As Grid
     Dim bfrStepIdx As Integer
     Dim arrowKey As Integer
     Dim nextSolution As SOLV_ORDER
     Dim diff As Difficulty
-    ''' <summary>
-    ''' Both answer arrays start as Nothing like the one above, independent of the counters declared
-    ''' before them, which start at 0.
-    ''' </summary>
     Dim uniqueAns() As Grid
     Dim severalAns() As Grid
-    ''' <summary>
-    ''' Booleans start False, so these flags read as cleared until code sets them.
-    ''' </summary>
     Dim chkBState As Boolean
     Dim chkCState As Boolean
     Dim chkDState As Boolean
@@ -143,10 +124,6 @@ Partial Public Class frmMain
     Dim gPia As Pia
 
     '#1.08
-    ''' <summary>
-    ''' Typed As Object, so any use of its members needs a cast or late binding, and a wrong type
-    ''' shows up only at run time.
-    ''' </summary>
     Public Property AblePanel As Object
 
 End Class
